@@ -21,7 +21,7 @@ Public Class Form1
        hModule As Integer, ByVal dwFlags As Integer) As _
        Integer
     'SND_ASYNCをコメントアウトするとサウンドを出した状態でプロセスは中断される
-    Const SND_ASYNC As Integer = &H1  '非同期(先) 
+    Friend Const SND_ASYNC As Integer = &H1  '非同期(先) 
 
     Dim UpPlayerWin As Boolean               '上プレイヤー（コンピュータあるいは人間）の勝敗
     Dim GetCard(1) As Short                 '上下プレイヤーの獲得した枚数を出す
@@ -59,9 +59,9 @@ Public Class Form1
             CardNumber(i) = 20
         Next
         Randomize()
-        For i = 47 To 2 Step -1
-            ' Rnd is below 1, so j runs from 1 to i - 1. For i = 47 that is 1 to 46.
-            j = Int((i - 1) * Rnd() + 1)
+        For i = 47 To 1 Step -1
+            ' Rnd is below 1, so j runs from 0 to i. For i = 47 that is 0 to 47.
+            j = Int((i + 1) * Rnd())
             Temp = CardNumber(i)
             CardNumber(i) = CardNumber(j)
             CardNumber(j) = Temp
