@@ -4,12 +4,9 @@ Public Class GameTests
         ClearRegistry()
         Dim start = StartScreen()
         GetTime(1)
-        Answer(Sub() start.Button1.PerformClick(),
-               Sub(f)
-                   Dim board = DirectCast(f, Form1)
-                   Assert.Equal(1000, board.TimerCom.Interval)
-                   board.TimerCom.Interval = 10
-                   WaitFor(Function() Not board.TimerCard.Enabled)
+        Assert.Equal(1000, GetTimeRet())
+        PlayOnBoard(start,
+               Sub(board)
                    Assert.Equal("ｺﾝﾋﾟｭｰﾀ", board.LblNameUp.Text)
                    Assert.Equal("人間", board.LblNameDown.Text)
                    Dim deck = Field(Of Short())(board, "CardNumber")

@@ -83,18 +83,22 @@ Module UI
     End Function
 
     Function FaceUp(ByVal board As Form1, ByVal upper As Boolean) As Integer()
-        Return Enumerable.Range(0, 24).Where(Function(i) Shown(board, upper, i).Cursor IsNot Cursors.Hand AndAlso Shown(board, upper, i).Image IsNot Nothing).ToArray()
+        Return Enumerable.Range(0, 24).Where(Function(i)
+                                                 Dim card = Shown(board, upper, i)
+                                                 Return card.Cursor IsNot Cursors.Hand AndAlso card.Image IsNot Nothing
+                                             End Function).ToArray()
     End Function
 
     Function Field(Of T)(ByVal board As Form1, ByVal name As String) As T
         Return CType(GetType(Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(board), T)
     End Function
 
-    'Opens the board from the start screen and waits for the deal; the take wait is shortened.
+    'Opens the board from the start screen and waits for the deal; the take wait, set from GetTimeRet, is shortened.
     Sub PlayOnBoard(ByVal start As FormStart, ByVal body As Action(Of Form1))
         Answer(Sub() start.Button1.PerformClick(),
                Sub(f)
                    Dim board = DirectCast(f, Form1)
+                   Assert.Equal(GetTimeRet(), board.TimerCom.Interval)
                    WaitFor(Function() Not board.TimerCard.Enabled)
                    board.TimerCom.Interval = 10
                    body(board)
