@@ -52,6 +52,7 @@ Public Class FormSetting
 
         ' The image index equals CardNum, so index 0 of the list is not used here.
         PB1.Image = frm1.ImageCard.Images.Item(CardNum)
+        frm1.Dispose()
 
         Select Case CardNum
             Case 1
@@ -349,6 +350,7 @@ Public Class FormSetting
                     keySW.SetValue("8", CardMany(7))
                     keySW.SetValue("9", CardMany(8))
                     keySW.SetValue("S", CardMany(9))
+                    keySW.Close()
                 Case 2
                     keySW = Microsoft.Win32.Registry.CurrentUser.CreateSubKey( _
                    "Software\Galvalio Software\20TORI\Set2")
@@ -362,6 +364,7 @@ Public Class FormSetting
                     keySW.SetValue("8", CardMany(7))
                     keySW.SetValue("9", CardMany(8))
                     keySW.SetValue("S", CardMany(9))
+                    keySW.Close()
                 Case 3
                     keySW = Microsoft.Win32.Registry.CurrentUser.CreateSubKey( _
                    "Software\Galvalio Software\20TORI\Set3")
@@ -375,6 +378,7 @@ Public Class FormSetting
                     keySW.SetValue("8", CardMany(7))
                     keySW.SetValue("9", CardMany(8))
                     keySW.SetValue("S", CardMany(9))
+                    keySW.Close()
             End Select
 
         Catch

@@ -77,6 +77,7 @@ Partial Public Class FormStart
                 Case "3"
                     GetTime(3)
             End Select
+            RegUser.Close()
         Catch
         End Try
     End Sub
@@ -152,6 +153,7 @@ Partial Public Class FormStart
                         CardMany(8) = RegPeairing.GetValue("9", 7)
                         CardMany(9) = RegPeairing.GetValue("S", 1)
                 End Select
+                RegPeairing.Close()
             Catch
                 '読み込まれた値が不正----
                 MsgBox("レジストリの読み込みエラーです。設定を初期値に戻します。", _

@@ -131,6 +131,7 @@ Public Class FormSystem
             Dim RegUser As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Galvalio Software\20TORI")
             RegUser.SetValue("Sound", Sounds.ToString())
             RegUser.SetValue("GetTime", n.ToString())
+            RegUser.Close()
         Catch
             MsgBox("レジストリの書き込みに失敗しました。", MsgBoxStyle.Critical, "20TORI--Error")
         End Try
