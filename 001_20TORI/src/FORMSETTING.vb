@@ -16,15 +16,13 @@ Public Class FormSetting
     Dim OneCard(9) As Byte
 
     Private Function UpDown(ByVal Up As Boolean)
-        Dim TRUE_BOOL As Boolean = True
-
         SetNum1.Minimum = 0
 
         ' Save the shown count before CardNum changes. Reversing these steps would store the value
         ' under the wrong kind.
         OneCard(CardNum - 1) = SetNum1.Value
 
-        If Up = TRUE_BOOL Then
+        If Up = True Then
             CardNum = CardNum + 1
         Else
             CardNum = CardNum - 1

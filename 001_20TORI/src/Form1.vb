@@ -42,7 +42,6 @@ Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i, j, k, Temp As Short
-        Dim M As Boolean = True
 
         TimerCom.Interval = GetTimeRet 'Form Componentに値が反映されていないからForm1_Load内で設定する
 
@@ -73,14 +72,12 @@ Public Class Form1
         Next
         '文字画像の読み込み
         Select Case ManAndCom
-            ' M is True, so these cases read False for two humans and True for computer versus
-            ' human.
-            Case Not M
+            Case False
                 LblPlayerUp.Image = ImagePlayer.Images(0)
                 LblPlayerDown.Image = ImagePlayer.Images(0)
                 LblNameUp.Text = "人間①"
                 LblNameDown.Text = "人間②"
-            Case M
+            Case True
                 LblPlayerUp.Image = ImagePlayer.Images(1)
                 LblPlayerDown.Image = ImagePlayer.Images(0)
                 LblNameUp.Text = "ｺﾝﾋﾟｭｰﾀ"
@@ -91,18 +88,17 @@ Public Class Form1
     End Sub
     'グラフィックスをセーブ(自陣配置)
     Private Function CardSet1(ByVal i As Short, ByVal num As Short, ByVal Enb As Boolean)
-        Dim M As Boolean = True    'MはBoolean値（TrueもしくはFalse）が入る
         Dim Label1(23) As Label
         Dim x, y As Short
         Label1(i) = New Label
         Label1(i).Visible = True
-        If num = 0 And Enb = M Then
+        If num = 0 And Enb = True Then
             Label1(i).Cursor = Cursors.Hand 'カーソルの指定
         End If
 
         Label1(i).BackColor = Color.Green
         ' With Enb False no image is set, leaving a plain green block over a taken card.
-        If Enb = M Then
+        If Enb = True Then
             Label1(i).Image = ImageCard.Images(num)
         End If
         Label1(i).Width = 81
@@ -136,17 +132,16 @@ Public Class Form1
     '--------------------------------------------------
     'グラフィックスをセーブ(他陣配置)
     Private Function CardSet2(ByVal i As Short, ByVal num As Short, ByVal Enb As Boolean)
-        Dim M As Boolean = True    'MはBoolean値（TrueもしくはFalse）が入る
         Dim Label1(23) As Label
         Dim x, y As Short
         Label1(i) = New Label
         Label1(i).Visible = True
-        If num = 0 And Enb = M Then
+        If num = 0 And Enb = True Then
             Label1(i).Cursor = Cursors.Hand 'カーソルの指定
         End If
 
         Label1(i).BackColor = Color.Green
-        If Enb = M Then
+        If Enb = True Then
             Label1(i).Image = ImageCard.Images(num)
         End If
         Label1(i).Width = 81
@@ -209,9 +204,8 @@ Public Class Form1
 
     'LabelにMIXTABINDEXをクリックした時の場合分け (自陣)
     Private Sub MixLabel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim j As Boolean = True
         Dim tempnum As Short
-        If OnOff(0) = j Then                               'カードを取る順番だったら
+        If OnOff(0) = True Then                               'カードを取る順番だったら
             'WAVEモジュールファイル(ワヲワヲワヲ！）
             If ManAndCom = False Then WAVE(1)
 
@@ -227,8 +221,7 @@ Public Class Form1
     End Sub
     'LabelにTABINDEX+24をクリックした時の場合分け （他陣）
     Private Sub MixLabel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim j As Boolean = True
-        If OnOff(1) = j Then
+        If OnOff(1) = True Then
 
             If ManAndCom = True Then
                 WAVE(2)
@@ -406,7 +399,6 @@ EndOk:
     '評価値のタイマー
     Private Sub TimerCom_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerCom.Tick
         Dim Many As Short
-        Dim M As Boolean = True    'MはBoolean値（TrueもしくはFalse）が入る
         Dim i, j As Short
 
         For i = 0 To 1
@@ -429,9 +421,9 @@ EndOk:
 
         'カードの獲得枚数を取得
         Select Case UpPlayerWin
-            Case M
+            Case True
                 GetCard(0) += Many
-            Case Not M
+            Case False
                 GetCard(1) += Many
         End Select
 
@@ -500,10 +492,9 @@ EndOk:
 
     '誤ってフォームを閉じることを避ける（FormClosingというのもある）
     Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        Dim M As Boolean = True    'MはBoolean値（TrueもしくはFalse）が入る
         ' Closing this window ends the whole program unless a menu path cleared Ending first. It
         ' is set back to True for the next close.
-        If Ending = M Then End '終わる
+        If Ending = True Then End '終わる
         Ending = True
     End Sub
 
