@@ -88,37 +88,37 @@ Public Class Form1
     End Sub
     'グラフィックスをセーブ(自陣配置)
     Private Function CardSet1(ByVal i As Short, ByVal num As Short, ByVal Enb As Boolean)
-        Dim Label1(23) As Label
+        Dim LabelCard(23) As Label
         Dim x, y As Short
-        Label1(i) = New Label
-        Label1(i).Visible = True
+        LabelCard(i) = New Label
+        LabelCard(i).Visible = True
         If num = 0 And Enb = True Then
-            Label1(i).Cursor = Cursors.Hand 'カーソルの指定
+            LabelCard(i).Cursor = Cursors.Hand 'カーソルの指定
         End If
 
-        Label1(i).BackColor = Color.Green
+        LabelCard(i).BackColor = Color.Green
         ' With Enb False no image is set, leaving a plain green block over a taken card.
         If Enb = True Then
-            Label1(i).Image = ImageCard.Images(num)
+            LabelCard(i).Image = ImageCard.Images(num)
         End If
-        Label1(i).Width = 81
-        Label1(i).Height = 91
+        LabelCard(i).Width = 81
+        LabelCard(i).Height = 91
 
         ' The grid is 8 columns by 3 rows. Slot 13 is column 5, row 1, at Left 440, Top 96.
         x = i Mod 8
         y = i \ 8
 
-        Label1(i).Left = x * 88
-        Label1(i).Top = y * 96
-        Label1(i).TabIndex = i
-        Controls.Add(Label1(i))
+        LabelCard(i).Left = x * 88
+        LabelCard(i).Top = y * 96
+        LabelCard(i).TabIndex = i
+        Controls.Add(LabelCard(i))
 
         ' Controls.Add puts a new label at the back, so revealed faces and covers are brought over
         ' the face-down label at the same slot. Only face-down labels get the click handler.
         If num <> 0 Or Enb = False Then           '相手からのカードが取られる時
-            Label1(i).BringToFront()
+            LabelCard(i).BringToFront()
         Else                                    '自分の枚数が取られる時
-            AddHandler Label1(i).Click, AddressOf MixLabel1_Click
+            AddHandler LabelCard(i).Click, AddressOf MixLabel1_Click
         End If
 
         OnOff(0) = False
@@ -132,34 +132,34 @@ Public Class Form1
     '--------------------------------------------------
     'グラフィックスをセーブ(他陣配置)
     Private Function CardSet2(ByVal i As Short, ByVal num As Short, ByVal Enb As Boolean)
-        Dim Label1(23) As Label
+        Dim LabelCard(23) As Label
         Dim x, y As Short
-        Label1(i) = New Label
-        Label1(i).Visible = True
+        LabelCard(i) = New Label
+        LabelCard(i).Visible = True
         If num = 0 And Enb = True Then
-            Label1(i).Cursor = Cursors.Hand 'カーソルの指定
+            LabelCard(i).Cursor = Cursors.Hand 'カーソルの指定
         End If
 
-        Label1(i).BackColor = Color.Green
+        LabelCard(i).BackColor = Color.Green
         If Enb = True Then
-            Label1(i).Image = ImageCard.Images(num)
+            LabelCard(i).Image = ImageCard.Images(num)
         End If
-        Label1(i).Width = 81
-        Label1(i).Height = 91
+        LabelCard(i).Width = 81
+        LabelCard(i).Height = 91
 
         x = i Mod 8
         y = i \ 8
 
-        Label1(i).Left = x * 88
+        LabelCard(i).Left = x * 88
         ' Same layout, shifted 345 pixels down for the lower grid.
-        Label1(i).Top = y * 96 + 345
-        Label1(i).TabIndex = i
-        Controls.Add(Label1(i))
+        LabelCard(i).Top = y * 96 + 345
+        LabelCard(i).TabIndex = i
+        Controls.Add(LabelCard(i))
 
         If num <> 0 Or Enb = False Then          '相手の枚数が取られる時
-            Label1(i).BringToFront()             '自分からのカードが取られる時
+            LabelCard(i).BringToFront()             '自分からのカードが取られる時
         Else
-            AddHandler Label1(i).Click, AddressOf MixLabel2_Click
+            AddHandler LabelCard(i).Click, AddressOf MixLabel2_Click
         End If
 
         OnOff(1) = False
@@ -269,16 +269,16 @@ Public Class Form1
                     End If
                 Next
 
-                Dim Rms As Object
+                Dim RandomIndex As Object
                 Randomize()          '並び変える。TimerCardのブロックの前なので即座に実行
 
-                'Numberのカードの枚数を取得するため取得した配列の枚数をRmsに代入する
-                Rms = Int(TempNum * Rnd())
+                'Numberのカードの枚数を取得するため取得した配列の枚数をRandomIndexに代入する
+                RandomIndex = Int(TempNum * Rnd())
                 'i+1のカードを取る
-                CardMode(0, Number(Rms)) = 2
-                Dim tmp As Short = CardNumber(Number(Rms))
+                CardMode(0, Number(RandomIndex)) = 2
+                Dim tmp As Short = CardNumber(Number(RandomIndex))
                 If tmp = 20 Then tmp = 10
-                CardSet1(Number(Rms), tmp + 10, True)
+                CardSet1(Number(RandomIndex), tmp + 10, True)
             End If
 
             'コンピュータの評価（カードの数が多い方が取る）

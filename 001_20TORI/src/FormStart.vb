@@ -28,10 +28,10 @@ Partial Public Class FormStart
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         WAVE(0)
-        Dim OyaFormStart As New Form1
+        Dim frmForm1 As New Form1
         ' The start form is hidden while the game form runs modally.
         Me.Hide()
-        OyaFormStart.ShowDialog()
+        frmForm1.ShowDialog()
     End Sub
 
     Private Sub FormStart_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -101,13 +101,13 @@ Partial Public Class FormStart
         End Select
 
         '読み込みモード
-        Dim RegPeairing As RegistryKey
+        Dim RegSet As RegistryKey
         If LevelSetting = 0 Then
-            Dim XXX As Byte = 0
+            Dim i As Byte = 0
             Do
-                CardMany(XXX) = 5
-                XXX = XXX + 1
-            Loop While 0 <= XXX And XXX <= 8
+                CardMany(i) = 5
+                i = i + 1
+            Loop While 0 <= i And i <= 8
             CardMany(9) = 3
         Else
             Try
@@ -115,66 +115,66 @@ Partial Public Class FormStart
                     Case 1
                         ' CreateSubKey opens the key or creates it. On a first run the key is
                         ' empty and every default applies.
-                        RegPeairing = Registry.CurrentUser.CreateSubKey("Software\Galvalio Software\20TORI\Set1")
+                        RegSet = Registry.CurrentUser.CreateSubKey("Software\Galvalio Software\20TORI\Set1")
                         ' GetValue returns an Object. A stored value that cannot be converted
                         ' throws here, and the Catch restores the standard counts.
-                        CardMany(0) = RegPeairing.GetValue("1", 4)
-                        CardMany(1) = RegPeairing.GetValue("2", 4)
-                        CardMany(2) = RegPeairing.GetValue("3", 4)
-                        CardMany(3) = RegPeairing.GetValue("4", 5)
-                        CardMany(4) = RegPeairing.GetValue("5", 5)
-                        CardMany(5) = RegPeairing.GetValue("6", 5)
-                        CardMany(6) = RegPeairing.GetValue("7", 5)
-                        CardMany(7) = RegPeairing.GetValue("8", 5)
-                        CardMany(8) = RegPeairing.GetValue("9", 5)
-                        CardMany(9) = RegPeairing.GetValue("S", 6)
+                        CardMany(0) = RegSet.GetValue("1", 4)
+                        CardMany(1) = RegSet.GetValue("2", 4)
+                        CardMany(2) = RegSet.GetValue("3", 4)
+                        CardMany(3) = RegSet.GetValue("4", 5)
+                        CardMany(4) = RegSet.GetValue("5", 5)
+                        CardMany(5) = RegSet.GetValue("6", 5)
+                        CardMany(6) = RegSet.GetValue("7", 5)
+                        CardMany(7) = RegSet.GetValue("8", 5)
+                        CardMany(8) = RegSet.GetValue("9", 5)
+                        CardMany(9) = RegSet.GetValue("S", 6)
                     Case 2
-                        RegPeairing = Registry.CurrentUser.CreateSubKey("Software\Galvalio Software\20TORI\Set2")
-                        CardMany(0) = RegPeairing.GetValue("1", 5)
-                        CardMany(1) = RegPeairing.GetValue("2", 5)
-                        CardMany(2) = RegPeairing.GetValue("3", 5)
-                        CardMany(3) = RegPeairing.GetValue("4", 5)
-                        CardMany(4) = RegPeairing.GetValue("5", 5)
-                        CardMany(5) = RegPeairing.GetValue("6", 5)
-                        CardMany(6) = RegPeairing.GetValue("7", 6)
-                        CardMany(7) = RegPeairing.GetValue("8", 6)
-                        CardMany(8) = RegPeairing.GetValue("9", 6)
-                        CardMany(9) = RegPeairing.GetValue("S", 0)
+                        RegSet = Registry.CurrentUser.CreateSubKey("Software\Galvalio Software\20TORI\Set2")
+                        CardMany(0) = RegSet.GetValue("1", 5)
+                        CardMany(1) = RegSet.GetValue("2", 5)
+                        CardMany(2) = RegSet.GetValue("3", 5)
+                        CardMany(3) = RegSet.GetValue("4", 5)
+                        CardMany(4) = RegSet.GetValue("5", 5)
+                        CardMany(5) = RegSet.GetValue("6", 5)
+                        CardMany(6) = RegSet.GetValue("7", 6)
+                        CardMany(7) = RegSet.GetValue("8", 6)
+                        CardMany(8) = RegSet.GetValue("9", 6)
+                        CardMany(9) = RegSet.GetValue("S", 0)
                     Case 3
-                        RegPeairing = Registry.CurrentUser.CreateSubKey("Software\Galvalio Software\20TORI\Set3")
-                        CardMany(0) = RegPeairing.GetValue("1", 6)
-                        CardMany(1) = RegPeairing.GetValue("2", 4)
-                        CardMany(2) = RegPeairing.GetValue("3", 6)
-                        CardMany(3) = RegPeairing.GetValue("4", 4)
-                        CardMany(4) = RegPeairing.GetValue("5", 6)
-                        CardMany(5) = RegPeairing.GetValue("6", 4)
-                        CardMany(6) = RegPeairing.GetValue("7", 6)
-                        CardMany(7) = RegPeairing.GetValue("8", 4)
-                        CardMany(8) = RegPeairing.GetValue("9", 7)
-                        CardMany(9) = RegPeairing.GetValue("S", 1)
+                        RegSet = Registry.CurrentUser.CreateSubKey("Software\Galvalio Software\20TORI\Set3")
+                        CardMany(0) = RegSet.GetValue("1", 6)
+                        CardMany(1) = RegSet.GetValue("2", 4)
+                        CardMany(2) = RegSet.GetValue("3", 6)
+                        CardMany(3) = RegSet.GetValue("4", 4)
+                        CardMany(4) = RegSet.GetValue("5", 6)
+                        CardMany(5) = RegSet.GetValue("6", 4)
+                        CardMany(6) = RegSet.GetValue("7", 6)
+                        CardMany(7) = RegSet.GetValue("8", 4)
+                        CardMany(8) = RegSet.GetValue("9", 7)
+                        CardMany(9) = RegSet.GetValue("S", 1)
                 End Select
-                RegPeairing.Close()
+                RegSet.Close()
             Catch
                 '読み込まれた値が不正----
                 MsgBox("レジストリの読み込みエラーです。設定を初期値に戻します。", _
                         MsgBoxStyle.Critical, "20TORI--Error")
-                Dim XXX As Byte = 0
+                Dim i As Byte = 0
                 Do
-                    CardMany(XXX) = 5
-                    XXX = XXX + 1
-                Loop While 0 <= XXX And XXX <= 8
+                    CardMany(i) = 5
+                    i = i + 1
+                Loop While 0 <= i And i <= 8
                 CardMany(9) = 3
             End Try
             '------
             Try
-                Dim XXX As Byte = 0
+                Dim i As Byte = 0
                 Dim CountCard As Byte = 0
                 Do
                     ' CountCard is a Byte, so a sum above 255 does not fit and throws. The Catch
                     ' below then resets the standard counts.
-                    CountCard = CountCard + CardMany(XXX)
-                    XXX = XXX + 1
-                Loop While XXX >= 0 And XXX <= 9
+                    CountCard = CountCard + CardMany(i)
+                    i = i + 1
+                Loop While i >= 0 And i <= 9
                 ' Every preset must deal exactly 48 cards. Each set of defaults adds up to that:
                 ' standard is 9×5+3, Set1 is 4+4+4+5×6+6, Set2 is 5×6+6×3+0, and Set3 is
                 ' 6+4+6+4+6+4+6+4+7+1.
@@ -183,11 +183,11 @@ Partial Public Class FormStart
                     MsgBox("読み込まれた値が不正です。設定を初期値に戻します。(1)", _
                         MsgBoxStyle.Critical, _
                         "20TORI--Error")
-                    XXX = 0
+                    i = 0
                     Do
-                        CardMany(XXX) = 5
-                        XXX = XXX + 1
-                    Loop While 0 <= XXX And XXX <= 8
+                        CardMany(i) = 5
+                        i = i + 1
+                    Loop While 0 <= i And i <= 8
                     CardMany(9) = 3
                 End If
             Catch
@@ -195,11 +195,11 @@ Partial Public Class FormStart
                 MsgBox("読み込まれた値が不正です。設定を初期値に戻します。(2)", _
                     MsgBoxStyle.Critical, _
                     "20TORI--Error")
-                Dim XXX As Byte = 0
+                Dim i As Byte = 0
                 Do
-                    CardMany(XXX) = 5
-                    XXX = XXX + 1
-                Loop While 0 <= XXX And XXX <= 8
+                    CardMany(i) = 5
+                    i = i + 1
+                Loop While 0 <= i And i <= 8
                 CardMany(9) = 3
             End Try
         End If
