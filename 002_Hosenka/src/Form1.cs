@@ -31,12 +31,11 @@ namespace Hosenka
         /// </summary>
         private void RadioButton1_CheckedChanged(object sender, EventArgs e)
         {
-            bool flag = true;
             if (!this.RadioButton1.Checked)
             {
                 this.NumericUpDown1.Minimum = decimal.One;
             }
-            else if (this.RadioButton1.Checked == flag)
+            else if (this.RadioButton1.Checked)
             {
                 this.NumericUpDown1.Minimum = 0M;
             }
@@ -79,7 +78,7 @@ namespace Hosenka
                     // Num is read only when Start is pressed, so changing the field mid-draw has
                     // no effect until the next start. It is held as an object, so the arithmetic
                     // in the tick uses late-bound operators.
-                    this.Num = RuntimeHelpers.GetObjectValue(Conversion.Int(this.NumericUpDown1.Text));
+                    this.Num = Conversion.Int(this.NumericUpDown1.Text);
                     this.Timer1.Enabled = true;
                     this.Button1.Text = "停止";
                 }
